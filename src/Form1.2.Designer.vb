@@ -1,0 +1,53 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ImageList1 As ImageList
+    Public WithEvents Timer1 As Timer
+    Public WithEvents Timer2 As Timer
+    Public WithEvents ToolTip1 As ToolTip
+    Friend WithEvents PageSetupDialog1 As PageSetupDialog
+    Friend WithEvents PrintDocument1 As Drawing.Printing.PrintDocument
+    Friend WithEvents TreeView1 As TreeView
+    Public WithEvents Panel1 As Panel
+    Friend WithEvents PictureBox1 As PictureBox
+    Friend WithEvents LinkLabel2 As LinkLabel
+    Public WithEvents Image7 As PictureBox
+    Public WithEvents Label4 As Label
+    Public WithEvents Image1_0 As PictureBox
+    Public WithEvents Image1_1 As PictureBox
+    Public WithEvents Image1_2 As PictureBox
+    Public WithEvents Label3_0 As Label
+    Public WithEvents Label3_1 As Label
+    Public WithEvents Label3_2 As Label
+    Public WithEvents Image4 As PictureBox
+    Public WithEvents Image5 As PictureBox
+    Friend WithEvents StatusStrip1 As StatusStrip
+    Friend WithEvents ssLabel1 As ToolStripStatusLabel
+    Friend WithEvents ssLabel2 As ToolStripStatusLabel
+    Friend WithEvents ssLabel3 As ToolStripStatusLabel
+    Friend WithEvents ContextMenuStrip3 As ContextMenuStrip
+    Friend WithEvents csTbAdd As ToolStripMenuItem
+    Friend WithEvents csTbHenko As ToolStripMenuItem
+    Friend WithEvents csTbDelete As ToolStripMenuItem
+    Friend WithEvents SplitContainer1 As SplitContainer
+    Public WithEvents GroupBox1 As GroupBox
+    Public WithEvents TextBox4 As TextBox
+    Friend WithEvents DateTimePicker1 As DateTimePicker
+    Friend WithEvents LinkLabel3_2 As LinkLabel
+    Friend WithEvents LinkLabel3_1 As LinkLabel
+    Friend WithEvents LinkLabel3_0 As LinkLabel
+    Friend WithEvents LinkLabel1 As LinkLabel
+    Public WithEvents linkBtn3_2 As Button
+    Public WithEvents linkBtn3_1 As Button
+    Public WithEvents linkBtn3_0 As Button
+    Public WithEvents ComboBox2 As ComboBox
+    Public WithEvents ComboBox1 As ComboBox
+    Public WithEvents TextBox6 As TextBox
+    Public WithEvents TextBox3_1 As TextBox
+    Public WithEvents TextBox2_1 As TextBox
+    Public WithEvents TextBox3_0 As TextBox
+    Public WithEvents TextBox2_0 As TextBox
+    Public WithEvents TextBox1 As TextBox
+    Public WithEvents Image2 As PictureBox
+    Public WithEvents Label7 As Label
+End Class

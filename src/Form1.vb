@@ -1,0 +1,125 @@
+Imports TALNOREL_ClassLibrary.TALNOREL_Function
+Imports System.Data.OleDb
+
+
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+    'Windows フォーム デザイナーで必要です。
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents CancelBtn As System.Windows.Forms.Button
+    Friend WithEvents SaveBtn As System.Windows.Forms.Button
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents csIDAdd As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents csIDDelete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents csIDHenko As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PWDCopyBtn As System.Windows.Forms.Button
+    Friend WithEvents IDCopyBtn As System.Windows.Forms.Button
+    Friend WithEvents PasteBtn As System.Windows.Forms.Button
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents mnExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnExport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnTool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnHelpOya As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnHelp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnVersion As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnPrintOpe As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnPrint As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnPreview As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnPageSet As System.Windows.Forms.ToolStripMenuItem
+
+    'ツールバーのボタンの有効・無効の設定
+    Private loadSw As Boolean = False
+
+    'tbNewid,tbNewfolder,tbHenko,tbDelete,tbMemohenko,tbXmlread,tbXmlwrite
+    ' -1:初期状態
+    '  0:2重起動チェック処理後
+    '  1:メイン印刷、アップデート処理後
+    '  2:確認ダイアログ処理後
+    '  3:XML入力後
+    '  4:Website実行,D&D処理後
+    Private SyoriSw As Integer
+    ''' <summary>
+    ''' Starts as Nothing until a node is assigned, so code that reads it must allow for Nothing.
+    ''' </summary>
+    Private CurNode As TreeNode  '選択中の末端や枝のノード
+    Private KeySave As String  ' メニュー、ボタンがクリックした時のキーを保存
+    ''' <summary>
+    ''' Starts True, while UpdateFlag, AddHenkoSw and loadSw start False.
+    ''' </summary>
+    Private EventOkFlag As Boolean = True
+    Private UpdateFlag As Boolean      '更新したかのフラグ
+    Private AddHenkoSw As Boolean
+    Private SelNode As TreeNode 'foldercut用
+    ''' <summary>
+    ''' Upper bound 2 gives three elements in each array, indices 0 to 2.
+    ''' </summary>
+    Private dialDirection(2) As String
+    Private dialValue(2) As Integer
+    Private colWidthData() As String
+    Private animeCtr As Integer
+
+    'セルの選択位置用
+    Private csRowIdx As Int32
+    ''' <summary>
+    ''' Int32 is the same type as Integer.
+    ''' </summary>
+    Private csColIdx As Int32
+
+    'ノードの移動用
+    Private motoNode As TreeNode
+
+    '印刷処理用
+    Private printString As String
+    Private printFont As Font
+    Private printPosition As Integer
+
+    ''' <summary>
+    ''' Dim at class level declares Private fields, with the same access as the Private members
+    ''' above.
+    ''' </summary>
+    Dim marginTop As Integer
+    Dim marginBottom As Integer
+    Dim marginLeft As Integer
+    Dim marginRight As Integer
+
+    'アイコン番号
+    Dim FolderIcon_Close As Integer = 0
+    Dim FolderIcon_Open As Integer = 1
+    Dim MemoIcon_Normal As Integer = 2
+    Dim MemoIcon_Open As Integer = 3
+
+    ''' <summary>
+    ''' Declared with upper bound 2, so each array has three elements, index 0 to 2. That is the
+    ''' same count as the LinkLabel3_0 to LinkLabel3_2 and linkBtn3_0 to linkBtn3_2 controls.
+    ''' </summary>
+    Dim LinkLabel3(2) As LinkLabel 'LinkLabel3用配列'
+    Dim linkBtn3(2) As Button     'linkBtn3用配列'
+
+    ''' <summary>
+    ''' Control fields are Nothing until InitializeComponent assigns them, so code that touches a
+    ''' control must come after this call.
+    ''' </summary>
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        ' The Finally block makes the base Form teardown run even if disposing the component
+        ' container throws, so the window handle and child controls are still released.
+        Try
+            ' When disposing is False the call comes from the finalizer, where other managed
+            ' objects may already have been finalized, so the container is touched only on an
+            ' explicit Dispose. It is Nothing when no component was registered in it.
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+End Class
