@@ -65,10 +65,14 @@ Namespace My
         End Sub
 
         Public Function rootDrive() As String
-            ' Drive D is used only when it is ready. Otherwise the root of the start folder is
-            ' used, such as "C:\", which already ends in "\".
-            Dim driveInfo As New System.IO.DriveInfo("D")
-            If driveInfo.IsReady Then
+            ' Drive D is used only when it exists and is ready. Otherwise the root of the start
+            ' folder is used, such as "C:\", which already ends in "\".
+            Dim driveInfo As System.IO.DriveInfo = Nothing
+            Try
+                driveInfo = New System.IO.DriveInfo("D")
+            Catch ex As ArgumentException
+            End Try
+            If driveInfo IsNot Nothing AndAlso driveInfo.IsReady Then
                 Return "D:\"
             Else
                 Return System.IO.Path.GetPathRoot(System.Windows.Forms.Application.StartupPath)
