@@ -994,7 +994,7 @@ Partial Class Form1
         Me.MinimumSize = New System.Drawing.Size(874, 514)
         Me.Name = "Form1"
         Me.SizeGripStyle = System.Windows.Forms.SizeGripStyle.Hide
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.Text = "徒然IDKeeper.NX"
         Me.Panel1.ResumeLayout(False)
         Me.Panel1.PerformLayout()

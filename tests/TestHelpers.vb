@@ -1,0 +1,180 @@
+' Helpers for driving the program's forms: answering modal dialogs, raising a control's own
+' events, pumping the message loop and opening the vault as a user does.
+Imports System.Reflection
+
+''' <summary>Answers the modal dialogs that the program opens, keeping the text of each message box.</summary>
+Friend Module Dialogs
+    Public ReadOnly Texts As New List(Of String)
+    Private ReadOnly pending As New Queue(Of Action(Of Form))
+    Private ReadOnly handled As New HashSet(Of Form)
+    Private WithEvents ticker As New Timer With {.Interval = 50}
+
+    Public Sub Reset()
+        Texts.Clear()
+        pending.Clear()
+        seen.Clear()
+        handled.Clear()
+        ticker.Start()
+    End Sub
+
+    ''' <summary>The next message boxes are answered with these buttons, in order.</summary>
+    Public Sub Press(ParamArray results As DialogResult())
+        For Each r In results
+            Dim wanted = r
+            pending.Enqueue(Sub(f) PressButton(f, wanted))
+        Next
+    End Sub
+
+    ''' <summary>The next modal dialog is handed to this action.</summary>
+    Public Sub OnNext(action As Action(Of Form))
+        pending.Enqueue(action)
+    End Sub
+
+    Public ReadOnly Property Unused As Integer
+        Get
+            Return pending.Count
+        End Get
+    End Property
+
+    Private Sub ticker_Tick(sender As Object, e As EventArgs) Handles ticker.Tick
+        Dim top = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not handled.Contains(f))
+        ' A dialog is answered once its buttons can take a click, a tick after it shows.
+        If top Is Nothing OrElse Not Ready(top) Then Return
+        handled.Add(top)
+        AddHandler top.VisibleChanged, Sub(s, a) If Not top.Visible Then handled.Remove(top) : seen.Remove(top)
+        If IsMessageBox(top) Then Texts.Add(CStr(Field(top, "msgbox_text")))
+        Dim action As Action(Of Form) = If(pending.Count > 0, pending.Dequeue(), AddressOf PressFirst)
+        top.BeginInvoke(action, top)
+    End Sub
+
+    Private ReadOnly seen As New HashSet(Of Form)
+
+    Private Function Ready(f As Form) As Boolean
+        If seen.Add(f) Then Return False
+        Return Not IsMessageBox(f) OrElse CType(Field(f, "buttons"), Button()).Any(Function(b) b IsNot Nothing AndAlso b.CanSelect)
+    End Function
+
+    Private Function IsMessageBox(f As Form) As Boolean
+        Return f.GetType().Name = "MessageBoxForm"
+    End Function
+
+    Private Sub PressButton(f As Form, result As DialogResult)
+        Dim buttons = CType(Field(f, "buttons"), Button())
+        ' Mono's message box buttons carry no DialogResult; their text names it ("Yes", "No", ...).
+        buttons.First(Function(b) b IsNot Nothing AndAlso b.Text = result.ToString()).PerformClick()
+    End Sub
+
+    Private Sub PressFirst(f As Form)
+        If IsMessageBox(f) Then
+            CType(Field(f, "buttons"), Button())(0).PerformClick()
+        Else
+            f.DialogResult = DialogResult.Cancel
+        End If
+    End Sub
+
+    ''' <summary>The common dialog (file, folder, colour, print) that shows this form.</summary>
+    Public Function Owner(Of T As CommonDialog)(f As Form) As T
+        Return CType(Field(f, "owner"), T)
+    End Function
+
+    ''' <summary>Presses a named button field of a dialog object, as the user's click does.</summary>
+    Public Sub PressField(dialog As Object, buttonField As String)
+        CType(Field(dialog, buttonField), Button).PerformClick()
+    End Sub
+
+    Public Function Field(target As Object, name As String) As Object
+        Dim t = target.GetType()
+        Do While t IsNot Nothing
+            Dim fi = t.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+            If fi IsNot Nothing Then Return fi.GetValue(target)
+            t = t.BaseType
+        Loop
+        Throw New MissingFieldException(target.GetType().Name, name)
+    End Function
+End Module
+
+Friend Module Ui
+    ''' <summary>Raises a control's event through its own On... method, so the program's handler runs as it would for the user.</summary>
+    Public Sub Raise(target As Object, onMethod As String, e As EventArgs)
+        Dim m = target.GetType().GetMethods(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).
+            First(Function(mi) mi.Name = onMethod AndAlso mi.GetParameters().Length = 1 AndAlso mi.GetParameters()(0).ParameterType.IsInstanceOfType(e))
+        m.Invoke(target, {e})
+    End Sub
+
+    Public Sub Click(target As Control)
+        Raise(target, "OnClick", EventArgs.Empty)
+    End Sub
+
+    Public Sub MouseUp(target As Control, button As MouseButtons, Optional times As Integer = 1)
+        For i = 1 To times
+            Raise(target, "OnMouseUp", New MouseEventArgs(button, 1, 5, 5, 0))
+        Next
+    End Sub
+
+    Public Sub NodeClick(tree As TreeView, node As TreeNode, button As MouseButtons)
+        Raise(tree, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(node, button, 1, 5, 5))
+    End Sub
+
+    Public Function Node(tree As TreeView, ParamArray path As String()) As TreeNode
+        Dim n As TreeNode = tree.Nodes(0)
+        For Each p In path
+            n = n.Nodes.Cast(Of TreeNode)().FirstOrDefault(Function(c) c.Text = p)
+            If n Is Nothing Then Return Nothing
+        Next
+        Return n
+    End Function
+
+    ''' <summary>Runs the message loop until the condition holds or the time is up.</summary>
+    Public Function Pump(Optional until As Func(Of Boolean) = Nothing, Optional ms As Integer = 300) As Boolean
+        Dim limit = Date.Now.AddMilliseconds(If(until Is Nothing, ms, 10000))
+        Do
+            Application.DoEvents()
+            If until IsNot Nothing AndAlso until() Then Return True
+            Threading.Thread.Sleep(10)
+        Loop While Date.Now < limit
+        Return until Is Nothing
+    End Function
+End Module
+
+''' <summary>Each test starts from empty settings and a data folder of its own.</summary>
+Public MustInherit Class VaultTest
+    Protected Form As Form1
+
+    <SetUp>
+    Public Sub BaseSetUp()
+        Dialogs.Reset()
+        Try
+            DeleteSetting("BelneRix.NP")
+        Catch ex As ArgumentException
+        End Try
+        mdメイン.IDPasswordFolder = Path.Combine(Path.GetTempPath(), "vault-" & Guid.NewGuid().ToString("N")) & "\"
+        mdメイン.IDPasswordFile = mdメイン.IDPasswordFolder & "IDPasswordFileNP.mdb"
+    End Sub
+
+    <TearDown>
+    Public Sub BaseTearDown()
+        For Each f In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
+            Dialogs.Press(DialogResult.No)
+            f.Close()
+            f.Dispose()
+        Next
+        Pump()
+    End Sub
+
+    ''' <summary>Starts Form1 on the gate, as the program does after its start-up.</summary>
+    Protected Function ShowGate() As Form1
+        mdメイン.RegistryGetSub()
+        Form = New Form1()
+        Form.Show()
+        Pump(Function() Form.Panel1.Visible)
+        Return Form
+    End Function
+
+    ''' <summary>Opens the gate with the handle and waits for the tree.</summary>
+    Protected Function OpenVault() As Form1
+        ShowGate()
+        Click(Form.Image5)
+        Assert.That(Pump(Function() Form.TreeView1.Visible AndAlso Not Form.Panel1.Visible), "the tree did not show")
+        Return Form
+    End Function
+End Class
