@@ -35,7 +35,8 @@ Partial Public Class Form1
         Next
 
         ' A clone is inserted and the original removed. The dragged node is never attached to two
-        ' parents at once.
+        ' parents at once. The clone's tag carries the new category.
+        motoNode.Tag = "file/" & motoKey1 & "/" & sakiBunrui
         targetNode.Nodes.Insert(insertIndex + 1, motoNode.Clone)
         motoNode.Remove()
 

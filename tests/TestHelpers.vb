@@ -1,3 +1,4 @@
+Imports Mono.Data.Sqlite
 ' Helpers for driving the program's forms: answering modal dialogs, raising a control's own
 ' events, pumping the message loop and opening the vault as a user does.
 Imports System.Reflection
@@ -124,6 +125,13 @@ Friend Module Ui
         Return n
     End Function
 
+    ''' <summary>Types into the open label editor of the tree and presses Enter.</summary>
+    Public Sub TypeLabel(tree As TreeView, text As String)
+        CType(Dialogs.Field(tree, "edit_text_box"), TextBox).Text = text
+        GetType(TreeView).GetMethod("LabelEditFinished", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(tree, {tree, EventArgs.Empty})
+        Pump()
+    End Sub
+
     ''' <summary>Runs the message loop until the condition holds or the time is up.</summary>
     Public Function Pump(Optional until As Func(Of Boolean) = Nothing, Optional ms As Integer = 300) As Boolean
         Dim limit = Date.Now.AddMilliseconds(If(until Is Nothing, ms, 10000))
@@ -176,5 +184,33 @@ Public MustInherit Class VaultTest
         Click(Form.Image5)
         Assert.That(Pump(Function() Form.TreeView1.Visible AndAlso Not Form.Panel1.Visible), "the tree did not show")
         Return Form
+    End Function
+
+    ''' <summary>Puts a row straight into the vault's SQLite file (the form must have loaded); ID and password are stored encoded.</summary>
+    Protected Sub Seed(key As String, bunrui As String, name As String, Optional id As String = "", Optional pwd As String = "",
+                       Optional notes As String = "", Optional link2 As String = "", Optional day As String = "2024-05-01 00:00:00")
+        encryptSub(id)
+        encryptSub(pwd)
+        Using cn = Database(), cmd As New SqliteCommand("INSERT INTO IDPasswordtbl VALUES (?, ?, ?, 'http://example.jp/', 'ＩＤ', ?, 'パスワード', ?, ?, '/doc/a.txt', ?, '', 0, ?)", cn)
+            For Each v In {key, bunrui, name, id, pwd, notes, link2, day}
+                cmd.Parameters.Add(New SqliteParameter() With {.Value = v})
+            Next
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ''' <summary>The rows of the vault's table, read straight from its SQLite file.</summary>
+    Protected Function Rows(Optional where As String = "1=1") As DataRow()
+        Using cn = Database(), adapter As New SqliteDataAdapter("SELECT * FROM IDPasswordtbl WHERE " & where & " ORDER BY 分類, 名称", cn)
+            Dim table As New DataTable()
+            adapter.Fill(table)
+            Return table.Rows.Cast(Of DataRow)().ToArray()
+        End Using
+    End Function
+
+    Private Function Database() As SqliteConnection
+        Dim cn As New SqliteConnection("Data Source=" & mdメイン.IDPasswordFile.Replace("\", "/"))
+        cn.Open()
+        Return cn
     End Function
 End Class
