@@ -106,6 +106,11 @@ Friend Module Ui
         Raise(target, "OnClick", EventArgs.Empty)
     End Sub
 
+    ''' <summary>Clicks a menu or tool strip item the way the mouse does, so that its strip's ItemClicked is raised too.</summary>
+    Public Sub MenuClick(item As ToolStripItem)
+        Raise(item.Owner, "OnItemClicked", New ToolStripItemClickedEventArgs(item))
+    End Sub
+
     Public Sub MouseUp(target As Control, button As MouseButtons, Optional times As Integer = 1)
         For i = 1 To times
             Raise(target, "OnMouseUp", New MouseEventArgs(button, 1, 5, 5, 0))
