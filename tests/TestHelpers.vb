@@ -108,7 +108,11 @@ Friend Module Ui
 
     ''' <summary>Clicks a menu or tool strip item the way the mouse does, so that its strip's ItemClicked is raised too.</summary>
     Public Sub MenuClick(item As ToolStripItem)
-        Raise(item.Owner, "OnItemClicked", New ToolStripItemClickedEventArgs(item))
+        If TypeOf item.OwnerItem Is ToolStripDropDownItem Then
+            Raise(item.OwnerItem, "OnDropDownItemClicked", New ToolStripItemClickedEventArgs(item))
+        Else
+            Raise(item.Owner, "OnItemClicked", New ToolStripItemClickedEventArgs(item))
+        End If
     End Sub
 
     Public Sub MouseUp(target As Control, button As MouseButtons, Optional times As Integer = 1)
@@ -190,6 +194,18 @@ Public MustInherit Class VaultTest
         Assert.That(Pump(Function() Form.TreeView1.Visible AndAlso Not Form.Panel1.Visible), "the tree did not show")
         Return Form
     End Function
+
+    ' Shows the gate, fills the database, then opens the gate as a user does.
+    Protected Sub OpenWithData()
+        ShowGate()
+        Seed("240501000001", "銀行", "みずほ", "taro", "pa+ss(1)", "1行目" & vbCrLf & "2行目", "/doc/b.txt")
+        Seed("240501000002", "銀行", "あおぞら", "jiro", "pw2")
+        Seed("240501000003", "銀行", "")
+        Seed("240501000004", "メール", "")
+        Seed("240501000005", "ROOT", "ルートの項目", "root", "r")
+        Click(Form.Image5)
+        Pump(Function() Form.TreeView1.Visible)
+    End Sub
 
     ''' <summary>Puts a row straight into the vault's SQLite file (the form must have loaded); ID and password are stored encoded.</summary>
     Protected Sub Seed(key As String, bunrui As String, name As String, Optional id As String = "", Optional pwd As String = "",

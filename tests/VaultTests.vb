@@ -3,18 +3,6 @@ Imports System.Reflection
 Public Class TreeAndEntryTests
     Inherits VaultTest
 
-    ' Shows the gate, fills the database, then opens the gate as a user does.
-    Private Sub OpenWithData()
-        ShowGate()
-        Seed("240501000001", "銀行", "みずほ", "taro", "pa+ss(1)", "1行目" & vbCrLf & "2行目", "/doc/b.txt")
-        Seed("240501000002", "銀行", "あおぞら", "jiro", "pw2")
-        Seed("240501000003", "銀行", "")
-        Seed("240501000004", "メール", "")
-        Seed("240501000005", "ROOT", "ルートの項目", "root", "r")
-        Click(Form.Image5)
-        Pump(Function() Form.TreeView1.Visible)
-    End Sub
-
     <Test>
     Public Sub TheTreeShowsCategoriesAndEntriesSortedByName()
         OpenWithData()
