@@ -8,6 +8,7 @@ Module Runner
 
     <STAThread>
     Function Main(args As String()) As Integer
+        Console.OutputEncoding = New Text.UTF8Encoding(False)
         Dim runner As New NUnitTestAssemblyRunner(New DefaultTestAssemblyBuilder())
         Dim settings As New Dictionary(Of String, Object) From {{"RunOnMainThread", True}, {"NumberOfTestWorkers", 0}}
         runner.Load(GetType(Runner).Assembly, settings)
@@ -27,7 +28,7 @@ Module Runner
                 Report(child)
             Next
         ElseIf result.ResultState.Status = TestStatus.Failed Then
-            Console.WriteLine("FAILED {0}{1}{2}{1}{3}", result.FullName, vbLf, result.Message, result.StackTrace)
+            Console.WriteLine("FAILED {0}{1}{2}{1}{3}{4}", result.FullName, vbLf, result.Message, result.StackTrace, result.Output)
         End If
     End Sub
 
