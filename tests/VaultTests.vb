@@ -256,14 +256,18 @@ Public Class CategoryTests
         Assert.That(Rows().Length, Iz.EqualTo(1))
     End Sub
 
-    <Test>
-    Public Sub ARenamedCategoryTakesAllItsRows()
+    Private Sub OpenWithTwoCategories()
         ShowGate()
         Seed("240501000001", "銀行", "")
         Seed("240501000002", "銀行", "みずほ")
         Seed("240501000003", "メール", "Gmail")
         Click(Form.Image5)
         Pump(Function() Form.TreeView1.Visible)
+    End Sub
+
+    <Test>
+    Public Sub ARenamedCategoryTakesAllItsRows()
+        OpenWithTwoCategories()
         NodeClick(Form.TreeView1, Node(Form.TreeView1, "銀行"), MouseButtons.Right)
         Form.csTbHenko.PerformClick()
         Form.ContextMenuStrip3.Close()
@@ -275,12 +279,7 @@ Public Class CategoryTests
 
     <Test>
     Public Sub ADeletedCategoryTakesItsRows()
-        ShowGate()
-        Seed("240501000001", "銀行", "")
-        Seed("240501000002", "銀行", "みずほ")
-        Seed("240501000003", "メール", "Gmail")
-        Click(Form.Image5)
-        Pump(Function() Form.TreeView1.Visible)
+        OpenWithTwoCategories()
         NodeClick(Form.TreeView1, Node(Form.TreeView1, "銀行"), MouseButtons.Right)
         Dialogs.Press(DialogResult.Yes)
         Form.csTbDelete.PerformClick()
