@@ -37,10 +37,31 @@ Public Class DesktopTests
     End Sub
 
     <Test>
+    Public Sub TheVersionDialogShowsTheProductNearTheMenu()
+        OpenVault()
+        Dim seen As String = ""
+        Dim y As Integer
+        Dialogs.OnNext(Sub(f)
+                           Dim about = CType(f, frmAbout)
+                           seen = about.Label1.Text & "|" & about.Label2.Text & "|" & (about.Location = New Point(about.LocationXLink, about.LocationYLink))
+                           y = about.LocationYLink
+                           about.OKBtn.PerformClick()
+                       End Sub)
+        MenuClick(Form.mnVersion)
+        Pump()
+        ' My.Application.Info describes the entry assembly: the program when it runs, here the tests.
+        Dim entry = Reflection.Assembly.GetEntryAssembly()
+        Dim product = CType(Attribute.GetCustomAttribute(entry, GetType(Reflection.AssemblyProductAttribute)), Reflection.AssemblyProductAttribute).Product
+        Assert.That(seen, Iz.EqualTo(product & "|Version " & entry.GetName().Version.ToString() & "|True"))
+        Assert.That(y, Iz.EqualTo(Form.PointToScreen(Form.mnHelpOya.Bounds.Location).Y + 60))
+    End Sub
+
+    <Test>
     Public Sub TheUrlAndTheAttachedFilesOpenAndAttachmentsAreChosenAndCleared()
         OpenWithData()
         NodeClick(Form.TreeView1, Node(Form.TreeView1, "銀行", "みずほ"), MouseButtons.Left)
         Raise(Form.LinkLabel1, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Form.LinkLabel1.Links(0)))
+        Assert.That(Logged(1), Iz.EqualTo({"xdg-open http://example.jp/"}))
         Raise(Form.LinkLabel3_1, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Form.LinkLabel3_1.Links(0)))
         Assert.That(Logged(2), Iz.EqualTo({"xdg-open http://example.jp/", "xdg-open /doc/b.txt"}))
         ' 参照 on the empty third slot picks a file; ｸﾘｱ on the first slot empties it.

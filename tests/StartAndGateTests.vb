@@ -14,8 +14,7 @@ Public Class StartTests
         Dim aside As String = folder.TrimEnd("/"c) & ".aside"
         If Directory.Exists(folder) Then Directory.Move(folder, aside)
         Try
-            GetType(BelneRix.NX.My.MyApplication).GetMethod("MyApplication_Startup", BindingFlags.Instance Or BindingFlags.NonPublic).
-                Invoke(app, {app, New StartupEventArgs(New ReadOnlyCollection(Of String)(New String() {}))})
+            Startup(app)
             Assert.That(GetSetting("BelneRix.NP", "Startup", "PATH"), Iz.EqualTo(expected))
             Assert.That(File.Exists(folder & "IDPasswordFileNP.mdb"), Iz.False)
 
@@ -31,6 +30,40 @@ Public Class StartTests
             If Directory.Exists(folder) Then Directory.Delete(folder, True)
             If Directory.Exists(aside) Then Directory.Move(aside, folder)
         End Try
+    End Sub
+
+    Private Sub Startup(app As BelneRix.NX.My.MyApplication)
+        GetType(BelneRix.NX.My.MyApplication).GetMethod("MyApplication_Startup", BindingFlags.Instance Or BindingFlags.NonPublic).
+            Invoke(app, {app, New StartupEventArgs(New ReadOnlyCollection(Of String)(New String() {}))})
+    End Sub
+
+    <Test>
+    Public Sub AMissingDataFolderIsMadeAgainOrAnotherIsChosen()
+        Dim app As New BelneRix.NX.My.MyApplication()
+        Dim missing = Path.Combine(Path.GetTempPath(), "gone-" & Guid.NewGuid().ToString("N")) & "\"
+        SaveSetting("BelneRix.NP", "Startup", "PATH", missing)
+        ' Yes keeps the folder name; the form makes the folder with the database.
+        Dialogs.Press(DialogResult.Yes)
+        Startup(app)
+        Assert.That(Dialogs.Texts.Single(), Does.Contain("ドライブにルートフォルダが存在しません。"))
+        Form = BelneRix.NX.My.MyProject.Forms.Form1
+        Form.Show()
+        Pump(Function() Form.Panel1.Visible)
+        Assert.That(File.Exists(missing & "IDPasswordFileNP.mdb"))
+        Form.Close()
+        ' No chooses another folder, which becomes the saved PATH.
+        Directory.Delete(missing.TrimEnd("\"c), True)
+        Dim other = Path.Combine(Path.GetTempPath(), "other-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(other)
+        Dialogs.Press(DialogResult.No)
+        Dialogs.OnNext(Sub(f)
+                           Dim fbd = Dialogs.Owner(Of FolderBrowserDialog)(f)
+                           fbd.SelectedPath = other
+                           Dialogs.PressField(fbd, "okButton")
+                       End Sub)
+        Startup(app)
+        Assert.That(GetSetting("BelneRix.NP", "Startup", "PATH"), Iz.EqualTo(other & "\"))
+        Assert.That(mdメイン.IDPasswordFile, Iz.EqualTo(other & "\IDPasswordFileNP.mdb"))
     End Sub
 
     <Test>
