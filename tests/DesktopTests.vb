@@ -66,11 +66,7 @@ Public Class DesktopTests
         Assert.That(Logged(2), Iz.EqualTo({"xdg-open http://example.jp/", "xdg-open /doc/b.txt"}))
         ' 参照 on the empty third slot picks a file; ｸﾘｱ on the first slot empties it.
         Dim chosen = Path.GetTempFileName()
-        Dialogs.OnNext(Sub(f)
-                           Dim ofd = Dialogs.Owner(Of OpenFileDialog)(f)
-                           CType(Dialogs.Field(ofd, "fileNameComboBox"), ComboBox).Text = chosen
-                           Dialogs.PressField(ofd, "openSaveButton")
-                       End Sub)
+        Dialogs.PickFile(chosen)
         Form.linkBtn3_2.PerformClick()
         Dialogs.Press(DialogResult.Yes)
         Form.linkBtn3_0.PerformClick()
@@ -88,11 +84,7 @@ Public Class DesktopTests
         Dim file = Path.Combine(Path.GetTempPath(), "export-" & Guid.NewGuid().ToString("N") & ".txt")
         Dialogs.OnNext(Sub(f)
                            Dim d = CType(f, frmExport)
-                           Dialogs.OnNext(Sub(o)
-                                              Dim ofd = Dialogs.Owner(Of OpenFileDialog)(o)
-                                              CType(Dialogs.Field(ofd, "fileNameComboBox"), ComboBox).Text = file
-                                              Dialogs.PressField(ofd, "openSaveButton")
-                                          End Sub)
+                           Dialogs.PickFile(file)
                            d.sansyoBtn.PerformClick()
                            MenuClick(d.tsExport)
                            MenuClick(d.tsEditor)

@@ -98,11 +98,7 @@ Public Class PrintExportTests
 
     ' 参照 chooses this file in the file dialog.
     Private Sub ChooseFile(dialog As frmExport, file As String)
-        Dialogs.OnNext(Sub(f)
-                           Dim ofd = Dialogs.Owner(Of OpenFileDialog)(f)
-                           CType(Dialogs.Field(ofd, "fileNameComboBox"), ComboBox).Text = file
-                           Dialogs.PressField(ofd, "openSaveButton")
-                       End Sub)
+        Dialogs.PickFile(file)
         dialog.sansyoBtn.PerformClick()
     End Sub
 

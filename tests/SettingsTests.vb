@@ -9,15 +9,6 @@ Public Class SettingsTests
         Assert.That(Dialogs.Unused, Iz.EqualTo(0), "a dialog was not opened")
     End Sub
 
-    ' The next folder dialog picks this folder.
-    Private Sub PickFolder(path As String)
-        Dialogs.OnNext(Sub(f)
-                           Dim fbd = Dialogs.Owner(Of FolderBrowserDialog)(f)
-                           fbd.SelectedPath = path
-                           Dialogs.PressField(fbd, "okButton")
-                       End Sub)
-    End Sub
-
     <Test>
     Public Sub SettingsAreShownSavedAndTakeEffect()
         SaveSetting("BelneRix.NP", "Startup", "Key", "R/4/L/1//1")
@@ -40,7 +31,7 @@ Public Class SettingsTests
                                          Dialogs.PressField(cd, "okButton")
                                      End Sub)
                       Click(c.Label1)
-                      PickFolder(docs)
+                      Dialogs.PickFolder(docs)
                       c.docFolderBtn.PerformClick()
                       c.OKBtn.PerformClick()
                   End Sub)
@@ -95,7 +86,7 @@ Public Class SettingsTests
         OpenVault()
         Dim target = Path.Combine(Path.GetTempPath(), "root-" & Guid.NewGuid().ToString("N"))
         Configure(Sub(c)
-                      PickFolder(target)
+                      Dialogs.PickFolder(target)
                       ' Go on, the notice, the space check, the start notice, the end notice.
                       Dialogs.Press(DialogResult.Yes, DialogResult.OK, DialogResult.OK, DialogResult.OK, DialogResult.OK)
                       c.rootFolderBtn.PerformClick()
@@ -111,7 +102,7 @@ Public Class SettingsTests
         OpenVault()
         Dim target = Path.Combine(Path.GetTempPath(), "root-" & Guid.NewGuid().ToString("N"))
         Configure(Sub(c)
-                      PickFolder(target)
+                      Dialogs.PickFolder(target)
                       Dialogs.Press(DialogResult.No)
                       c.rootFolderBtn.PerformClick()
                       c.CancelBtn.PerformClick()

@@ -56,11 +56,7 @@ Public Class StartTests
         Dim other = Path.Combine(Path.GetTempPath(), "other-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(other)
         Dialogs.Press(DialogResult.No)
-        Dialogs.OnNext(Sub(f)
-                           Dim fbd = Dialogs.Owner(Of FolderBrowserDialog)(f)
-                           fbd.SelectedPath = other
-                           Dialogs.PressField(fbd, "okButton")
-                       End Sub)
+        Dialogs.PickFolder(other)
         Startup(app)
         Assert.That(GetSetting("BelneRix.NP", "Startup", "PATH"), Iz.EqualTo(other & "\"))
         Assert.That(mdメイン.IDPasswordFile, Iz.EqualTo(other & "\IDPasswordFileNP.mdb"))

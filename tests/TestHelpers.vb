@@ -73,6 +73,24 @@ Friend Module Dialogs
         End If
     End Sub
 
+    ''' <summary>The next folder dialog picks this folder.</summary>
+    Public Sub PickFolder(folder As String)
+        OnNext(Sub(f)
+                   Dim fbd = Owner(Of FolderBrowserDialog)(f)
+                   fbd.SelectedPath = folder
+                   PressField(fbd, "okButton")
+               End Sub)
+    End Sub
+
+    ''' <summary>The next file dialog takes this file name.</summary>
+    Public Sub PickFile(file As String)
+        OnNext(Sub(f)
+                   Dim ofd = Owner(Of OpenFileDialog)(f)
+                   CType(Field(ofd, "fileNameComboBox"), ComboBox).Text = file
+                   PressField(ofd, "openSaveButton")
+               End Sub)
+    End Sub
+
     ''' <summary>The common dialog (file, folder, colour, print) that shows this form.</summary>
     Public Function Owner(Of T As CommonDialog)(f As Form) As T
         Return CType(Field(f, "owner"), T)
