@@ -9,7 +9,6 @@ Imports Mono.Data.Sqlite
 Namespace Global.System.Data.OleDb
 
     Public Class OleDbConnection
-        Implements IDisposable
 
         Private connString As String = ""
         Friend Inner As SqliteConnection
@@ -34,10 +33,6 @@ Namespace Global.System.Data.OleDb
 
         Public Sub Close()
             Inner.Close()
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            If Inner IsNot Nothing Then Inner.Dispose()
         End Sub
     End Class
 
