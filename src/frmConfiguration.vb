@@ -87,7 +87,8 @@ Public Class frmConfiguration
                 SaveSetting("BelneRix.NP", "Startup", "PATH", fbd.SelectedPath & "\")
                 '新しいルートフォルダは再起動後に利用する
                 Me.Close()
-                Frm1.Close()
+                'メインフォームは設定画面の ShowDialog が戻った後、メインのループで閉じる
+                Frm1.BeginInvoke(New MethodInvoker(AddressOf Frm1.Close))
             End If
         End Using
     End Sub

@@ -85,12 +85,16 @@ Public Class SettingsTests
     Public Sub ARootFolderChangeCopiesTheDataAndTheNextStartUsesIt()
         OpenVault()
         Dim target = Path.Combine(Path.GetTempPath(), "root-" & Guid.NewGuid().ToString("N"))
+        Dim openInDialog As Boolean
         Configure(Sub(c)
                       Dialogs.PickFolder(target)
                       ' Go on, the notice, the space check, the start notice, the end notice.
                       Dialogs.Press(DialogResult.Yes, DialogResult.OK, DialogResult.OK, DialogResult.OK, DialogResult.OK)
                       c.rootFolderBtn.PerformClick()
+                      openInDialog = Form.Visible
                   End Sub)
+        ' Form1 closes in the main loop, after the dialog has returned (closed inside it, Mono's main loop would go on).
+        Assert.That(openInDialog)
         Assert.That(File.Exists(Path.Combine(target, "IDPasswordFileNP.mdb")))
         Assert.That(GetSetting("BelneRix.NP", "Startup", "PATH"), Iz.EqualTo(target & "\"))
         Assert.That(Dialogs.Texts.Last(), Does.StartWith("ルートフォルダの変更処理が正常に終了しました"))
