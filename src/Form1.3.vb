@@ -265,6 +265,7 @@ Partial Public Class Form1
                 TreeView1.Focus()
                 TreeView1.SelectedNode = TreeView1.Nodes(0) '一番上の見出し語へ
             Catch ex As Exception
+                oleCn.Close()
                 dbCmd = "分類を削除中に異常が発生しました" & vbCrLf & vbCrLf & ex.ToString
                 MsgBox(dbCmd, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly Or
                        MsgBoxStyle.MsgBoxSetForeground, My.Application.Info.ProductName)
@@ -309,6 +310,7 @@ Partial Public Class Form1
                 TreeView1.Focus()               '一番上の見出しへ
                 TreeView1.SelectedNode = TreeView1.Nodes(0)
             Catch ex As Exception
+                oleCn.Close()
                 dbCmd = "ＩＤデータを削除中に異常が発生しました" & vbCrLf & vbCrLf & ex.ToString
                 MsgBox(dbCmd, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly Or MsgBoxStyle.MsgBoxSetForeground,
                    My.Application.Info.ProductName)
@@ -470,7 +472,11 @@ Partial Public Class Form1
                 Return False
             End If
         Catch ex As Exception
-            ' A database error also refuses the name, and no message is shown.
+            ' A database error also refuses the name.
+            oleCn.Close()
+            fnc = "分類名を確認中に異常が発生しました" & vbCrLf & vbCrLf & ex.ToString
+            MsgBox(fnc, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly Or
+                   MsgBoxStyle.MsgBoxSetForeground, My.Application.Info.ProductName)
             Return True
         End Try
     End Function
@@ -528,6 +534,7 @@ Partial Public Class Form1
             oleCmd.Dispose()
             oleCn.Close()
         Catch ex As Exception
+            oleCn.Close()
             Dim w1 As String = "分類名を変更中に異常が発生しました" & vbCrLf & vbCrLf & ex.ToString
             MsgBox(w1, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly Or
             MsgBoxStyle.MsgBoxSetForeground, My.Application.Info.ProductName)

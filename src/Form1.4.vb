@@ -400,6 +400,8 @@ Partial Public Class Form1
         encryptSub(strPWD)
         If Trim(TextBox4.Text).ToLower = "http://" Then TextBox4.Text = ""
 
+        ' The result stays False unless the insert or the update below succeeds.
+        doDatacheckAndUpdate = False
         Select Case SyoriSw
             Case 1
                 Try
@@ -435,6 +437,7 @@ Partial Public Class Form1
                     dtTable.Rows.Add(dtRow)
                     Dim oleCB As OleDbCommandBuilder = New OleDbCommandBuilder(oleDa)
                     oleDa.Update(dtSet, "dtSetTable")
+                    doDatacheckAndUpdate = True
                 Catch ex As Exception
                     MsgBox(ex.ToString, MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, My.Application.Info.ProductName)
                 End Try
@@ -481,15 +484,13 @@ Partial Public Class Form1
                     oleCmd.Parameters.AddWithValue("@Key1", KeySave)
 
                     oleCmd.ExecuteNonQuery()
-
+                    doDatacheckAndUpdate = True
                 Catch ex As Exception
                     MsgBox(ex.ToString, MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, My.Application.Info.ProductName)
                 End Try
                 oleCmd.Dispose()
                 oleCn.Close()
         End Select
-
-        doDatacheckAndUpdate = True
     End Function
 
     Private Sub InputAreaInitSub()

@@ -247,6 +247,28 @@ Public MustInherit Class VaultTest
         End Using
     End Function
 
+    ''' <summary>Another program holds the vault's file against writes until the returned action frees it.</summary>
+    Protected Function Lock() As Action
+        ' The program's statements then give up after a second instead of thirty.
+        If Not mdメイン.oleCn.Inner.ConnectionString.Contains("Timeout") Then mdメイン.oleCn.Inner.ConnectionString &= ";Default Timeout=1"
+        Dim cn = Database()
+        Using cmd As New SqliteCommand("BEGIN IMMEDIATE", cn)
+            cmd.ExecuteNonQuery()
+        End Using
+        Return AddressOf cn.Dispose
+    End Function
+
+    ''' <summary>The vault's file is gone, its drive taken out, until the returned action puts it back.</summary>
+    Protected Function TakeAway() As Action
+        Dim file = mdメイン.IDPasswordFile.Replace("\", "/")
+        IO.File.Move(file, file & ".away")
+        Return Sub()
+                   ' SQLite may have made an empty file in its place.
+                   IO.File.Delete(file)
+                   IO.File.Move(file & ".away", file)
+               End Sub
+    End Function
+
     Private Function Database() As SqliteConnection
         Dim cn As New SqliteConnection("Data Source=" & mdメイン.IDPasswordFile.Replace("\", "/"))
         cn.Open()

@@ -98,6 +98,39 @@ Public Class TreeAndEntryTests
     End Sub
 
     <Test>
+    Public Sub ASaveThatFailsKeepsTheInputAndTheNextSaveWorks()
+        OpenWithData()
+        NodeClick(Form.TreeView1, Node(Form.TreeView1, "メール"), MouseButtons.Right)
+        Form.csIDAdd.PerformClick()
+        Form.ContextMenuStrip3.Close()
+        FillEntry("Gmail", "hanako", "secret")
+        Dim free = Lock()
+        Form.SaveBtn.PerformClick()
+        Pump()
+        free()
+        Assert.That(Node(Form.TreeView1, "メール", "Gmail"), Iz.Null)
+        Assert.That(Form.GroupBox1.Visible, Iz.True)
+        Form.SaveBtn.PerformClick()
+        Pump()
+        Assert.That(Node(Form.TreeView1, "メール", "Gmail"), Iz.Not.Null)
+        ' An edited entry likewise; the click selects its node.
+        Form.TreeView1.SelectedNode = Node(Form.TreeView1, "銀行", "あおぞら")
+        NodeClick(Form.TreeView1, Form.TreeView1.SelectedNode, MouseButtons.Left)
+        Form.TextBox1.Text = "あおぞら銀行"
+        free = Lock()
+        Form.SaveBtn.PerformClick()
+        Pump()
+        free()
+        Assert.That(Node(Form.TreeView1, "銀行", "あおぞら"), Iz.Not.Null)
+        Assert.That(Form.GroupBox1.Visible, Iz.True)
+        Form.SaveBtn.PerformClick()
+        Pump()
+        Assert.That(Rows("Key1='240501000002'").Single()("名称"), Iz.EqualTo("あおぞら銀行"))
+        Assert.That(Node(Form.TreeView1, "銀行", "あおぞら銀行"), Iz.Not.Null)
+        Assert.That(Dialogs.Texts.Count, Iz.EqualTo(2))
+    End Sub
+
+    <Test>
     Public Sub AnEditedEntryIsUpdatedWithItsDate()
         OpenWithData()
         NodeClick(Form.TreeView1, Node(Form.TreeView1, "銀行", "あおぞら"), MouseButtons.Left)
@@ -275,6 +308,41 @@ Public Class CategoryTests
         Assert.That(Rows("分類='ネット銀行'").Length, Iz.EqualTo(2))
         Assert.That(Rows("分類='銀行'"), Iz.Empty)
         Assert.That(Node(Form.TreeView1, "ネット銀行", "みずほ"), Iz.Not.Null)
+    End Sub
+
+    <Test>
+    Public Sub WhatFailsWhileTheFileCantBeUsedWorksAtTheNextTry()
+        OpenWithTwoCategories()
+        ' Each step is taken once while the file can't be used, then again when it can.
+        Dim twice = Sub(block As Func(Of Action), act As Action)
+                        Dim free = block()
+                        act()
+                        free()
+                        act()
+                    End Sub
+        Dim menu = Sub(node As TreeNode, item As ToolStripItem)
+                       NodeClick(Form.TreeView1, node, MouseButtons.Right)
+                       If item Is Form.csIDDelete OrElse item Is Form.csTbDelete Then Dialogs.Press(DialogResult.Yes)
+                       item.PerformClick()
+                       Form.ContextMenuStrip3.Close()
+                       Pump()
+                   End Sub
+        twice(AddressOf Lock, Sub() menu(Node(Form.TreeView1, "銀行", "みずほ"), Form.csIDDelete))
+        Assert.That(Rows("名称='みずほ'"), Iz.Empty)
+        twice(AddressOf Lock, Sub()
+                                  menu(Node(Form.TreeView1, "銀行"), Form.csTbHenko)
+                                  TypeLabel(Form.TreeView1, "ネット銀行")
+                              End Sub)
+        Assert.That(Rows("分類='ネット銀行'").Length, Iz.EqualTo(1))
+        twice(AddressOf Lock, Sub() menu(Node(Form.TreeView1, "ネット銀行"), Form.csTbDelete))
+        Assert.That(Rows("分類='ネット銀行'"), Iz.Empty)
+        ' The name check of a new category reads the file; the editor opens again for the next try.
+        menu(Form.TreeView1.Nodes(0), Form.csTbAdd)
+        twice(AddressOf TakeAway, Sub() TypeLabel(Form.TreeView1, "カード"))
+        Assert.That(Rows("分類='カード'").Length, Iz.EqualTo(1))
+        Assert.That(Dialogs.Texts.Where(Function(t) t.Contains("異常")).Select(Function(t) t.Split(CChar(vbCr))(0)), Iz.EqualTo({
+            "ＩＤデータを削除中に異常が発生しました", "分類名を変更中に異常が発生しました",
+            "分類を削除中に異常が発生しました", "分類名を確認中に異常が発生しました"}))
     End Sub
 
     <Test>
