@@ -436,14 +436,14 @@ Partial Public Class Form1
         Dim wfInvalidChars As Char() = System.IO.Path.GetInvalidFileNameChars
         If bName.IndexOfAny(wfInvalidChars) <> -1 Then
             fnc = "名前に不適切な文字が含まれています（\/:*?""<>|）" & vbCrLf & vbCrLf & bName
-            MsgBox(fnc, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly Or MsgBoxStyle.Question Or
+            MsgBox(fnc, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly Or
                    MsgBoxStyle.MsgBoxSetForeground, My.Application.Info.ProductName)
             Return True
         End If
         ' A name made only of digits, such as "123", is refused.
         If IsNumeric(bName) Then
             fnc = "数字だけでは名前を構成できません" & vbCrLf & vbCrLf & bName
-            MsgBox(fnc, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly Or MsgBoxStyle.Question Or
+            MsgBox(fnc, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly Or
                    MsgBoxStyle.MsgBoxSetForeground, My.Application.Info.ProductName)
             Return True
         End If

@@ -547,6 +547,7 @@ Partial Public Class Form1
         ' the first line.
         PrintEditSub()
 
+        If printFont IsNot Nothing Then printFont.Dispose()
         printFont = New Font("メイリオ", 9, FontStyle.Regular)
         printPosition = 0
 

@@ -7,6 +7,7 @@ Partial Public Class Form1
     Private Sub PrintSub()
         'フォントを指定する
         Call PrintEditSub()
+        If printFont IsNot Nothing Then printFont.Dispose()
         printFont = New Font("メイリオ", 9, FontStyle.Regular)
         ' PrintEditSub must run first because PrintPage reads printString. Resetting printPosition
         ' to 0 makes PrintPage start at the first character and normalize line breaks again.
@@ -38,7 +39,7 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Margins are kept in the four fields between calls and loaded into the dialog before it
-    ''' opens. The fields stay 0 until a dialog has been accepted.
+    ''' opens. Form1_Load sets them to 100; they change only when a dialog is accepted.
     ''' </summary>
     Private Sub PageSetSub()
 
@@ -73,7 +74,7 @@ Partial Public Class Form1
                 marginBottom = PageSetupDialog1.PageSettings.Margins.Bottom
             End If
         Catch ex As Exception
-            MsgBox("プリンタ設定中に異常が発生しました。" & vbCrLf & ex.Message & vbCrLf & ex.ToString, MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxSetForeground, My.Application.Info.ProductName)
+            MsgBox("プリンタ設定中に異常が発生しました。" & vbCrLf & ex.Message & vbCrLf & ex.ToString, MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, My.Application.Info.ProductName)
         End Try
 
     End Sub

@@ -30,7 +30,7 @@ Module MdRootPathChange
         '新しいルートと現在のドライブ割当状況を確認
         If Int(DestDrv.AvailableFreeSpace / 1024) < Int(GetDirectorySize(SorcInfo) / 1024) Then
             MsgBox("新しいルートフォルダを作成するための十分な空き容量がありません。処理を中断します", _
-                   MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxSetForeground, _
+                   MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, _
                    My.Application.Info.ProductName)
             Return False
         End If
@@ -49,7 +49,7 @@ Module MdRootPathChange
             Cursor.Current = Cursors.Default
             lbl.Text = ""
             ' Inside a VB Catch block, Err.Number is set from the caught exception.
-            MsgBox("新ルートフォルダへのコピー中に異常が発生しました（" & Err.Number & "）。処理を中断します｡", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxSetForeground, My.Application.Info.ProductName)    'ユーザーへ通知
+            MsgBox("新ルートフォルダへのコピー中に異常が発生しました（" & Err.Number & "）。処理を中断します｡", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, My.Application.Info.ProductName)    'ユーザーへ通知
             Return False
         End Try
 

@@ -123,11 +123,12 @@ Public Class frmExport
     'タブ区切りのテキストファイルとしてエクスポート処理
     Private Function doDownload() As Boolean
 
+        Dim sw As System.IO.StreamWriter = Nothing
         Try
             Dim cnt As Integer = 0
 
             ' False overwrites any existing file; text is written in Shift_JIS.
-            Dim sw As New System.IO.StreamWriter(fileName, False, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
+            sw = New System.IO.StreamWriter(fileName, False, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
 
             ' Rows with an empty 名称 are left out, and rows come sorted by 名称.
             Dim WSql As String = "SELECT * FROM IDPasswordtbl WHERE 分類=?" & _
@@ -167,6 +168,7 @@ Public Class frmExport
             Return True
 
         Catch ex As Exception
+            If sw IsNot Nothing Then sw.Close()
             MsgBox("異常が発生したため処理を続行できませんでした。" & vbCrLf & vbCrLf & ex.ToString(), MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground, My.Application.Info.ProductName)
             Return False
         End Try

@@ -17,6 +17,7 @@ Module mdハードコピー
         'フォームのGraphicsオブジェクトを取得
         Dim g As System.Drawing.Graphics = frm.CreateGraphics()
         'フォームと同じ大きさの画像を作成するためのBitmapを作成
+        If HardCopyImage IsNot Nothing Then HardCopyImage.Dispose()
         HardCopyImage = New System.Drawing.Bitmap(frm.Size.Width, frm.Size.Height, g)
         Dim bmpg As System.Drawing.Graphics = _
             System.Drawing.Graphics.FromImage(HardCopyImage)
@@ -32,6 +33,8 @@ Module mdハードコピー
         g.ReleaseHdc(dcDest)
         ' Both HDCs must be released before either Graphics object is used again.
         bmpg.ReleaseHdc(dcSrc)
+        bmpg.Dispose()
+        g.Dispose()
 
     End Sub
 
