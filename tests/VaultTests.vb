@@ -34,10 +34,7 @@ Public Class TreeAndEntryTests
 
     <Test>
     Public Sub AnEntryIsAddedWithItsIdAndPasswordStoredEncoded()
-        OpenWithData()
-        NodeClick(Form.TreeView1, Node(Form.TreeView1, "メール"), MouseButtons.Right)
-        Form.csIDAdd.PerformClick()
-        Form.ContextMenuStrip3.Close()
+        StartAnEntryInMail()
         FillEntry("Gmail", "hanako", "secret")
         Form.SaveBtn.PerformClick()
         Pump()
@@ -52,6 +49,14 @@ Public Class TreeAndEntryTests
         Assert.That(Dialogs.Texts, Iz.Empty)
     End Sub
 
+    ' Opens the vault and starts a new entry in メール from its context menu.
+    Private Sub StartAnEntryInMail()
+        OpenWithData()
+        NodeClick(Form.TreeView1, Node(Form.TreeView1, "メール"), MouseButtons.Right)
+        Form.csIDAdd.PerformClick()
+        Form.ContextMenuStrip3.Close()
+    End Sub
+
     Private Sub FillEntry(name As String, id As String, pwd As String)
         Form.TextBox1.Text = name
         Form.ComboBox1.Text = "ＩＤ"
@@ -64,10 +69,7 @@ Public Class TreeAndEntryTests
 
     <Test>
     Public Sub SaveChecksTheEntryBeforeAnythingIsWritten()
-        OpenWithData()
-        NodeClick(Form.TreeView1, Node(Form.TreeView1, "メール"), MouseButtons.Right)
-        Form.csIDAdd.PerformClick()
-        Form.ContextMenuStrip3.Close()
+        StartAnEntryInMail()
         Dim attempt = Function(name As String, idTitle As String, id As String, id2 As String, pwTitle As String, pw As String, pw2 As String)
                           Form.TextBox1.Text = name
                           Form.ComboBox1.Text = idTitle
@@ -99,10 +101,7 @@ Public Class TreeAndEntryTests
 
     <Test>
     Public Sub ASaveThatFailsKeepsTheInputAndTheNextSaveWorks()
-        OpenWithData()
-        NodeClick(Form.TreeView1, Node(Form.TreeView1, "メール"), MouseButtons.Right)
-        Form.csIDAdd.PerformClick()
-        Form.ContextMenuStrip3.Close()
+        StartAnEntryInMail()
         FillEntry("Gmail", "hanako", "secret")
         Dim free = Lock()
         Form.SaveBtn.PerformClick()
@@ -161,10 +160,7 @@ Public Class TreeAndEntryTests
 
     <Test>
     Public Sub CancelDropsTheInputAndUnlocksTheTree()
-        OpenWithData()
-        NodeClick(Form.TreeView1, Node(Form.TreeView1, "メール"), MouseButtons.Right)
-        Form.csIDAdd.PerformClick()
-        Form.ContextMenuStrip3.Close()
+        StartAnEntryInMail()
         Form.TextBox1.Text = "途中"
         Dialogs.Press(DialogResult.Yes)
         Form.CancelBtn.PerformClick()
