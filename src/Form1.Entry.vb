@@ -167,7 +167,7 @@ Partial Public Class Form1
         SaveBtn.Enabled = True
     End Sub
 
-    Private Sub TextBo6x_TextChanged(sender As Object, e As System.EventArgs) Handles TextBox6.TextChanged
+    Private Sub TextBox6_TextChanged(sender As Object, e As System.EventArgs) Handles TextBox6.TextChanged
         If loadSw = False Then Exit Sub
         If EventOkFlag = False Then Exit Sub
 
@@ -235,7 +235,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub LinkLabel2_0_1_2_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel3_2.LinkClicked, LinkLabel3_1.LinkClicked, LinkLabel3_0.LinkClicked
+    Private Sub LinkLabel3_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel3_2.LinkClicked, LinkLabel3_1.LinkClicked, LinkLabel3_0.LinkClicked
         Try
             System.Diagnostics.Process.Start(CType(sender, LinkLabel).Text)
         Catch ex As Exception

@@ -84,9 +84,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
-        Dim a As New TALNOREL_ClassLibrary.Gradation
-        a.ControlGradation(Me, e.Graphics, BaseColor, BaseLightColor, SystemColors.Control, 3)
-        a = Nothing
+        Dim Gradation As New TALNOREL_ClassLibrary.Gradation
+        Gradation.ControlGradation(Me, e.Graphics, BaseColor, BaseLightColor, SystemColors.Control, 3)
+        Gradation = Nothing
     End Sub
 
     Private Sub Form1_Shown(sender As Object, e As EventArgs) Handles Me.Shown
@@ -272,45 +272,45 @@ Partial Public Class Form1
     Private Sub Image5_Click(sender As Object, e As EventArgs) Handles Image5.Click
 
         '開錠キー設定されている？
-        Dim dialNaca As Boolean = False
+        Dim keyMismatch As Boolean = False
         ' With keyLockSw 0 the gate opens only if no dial was touched. With 1, all three
         ' directions and all three counts must match keyRL and keyValue.
         Select Case keyLockSw
             Case 0
                 If dialDirection(0) <> "" Then
-                    dialNaca = True
+                    keyMismatch = True
                 End If
                 If dialDirection(1) <> "" Then
-                    dialNaca = True
+                    keyMismatch = True
                 End If
                 If dialDirection(2) <> "" Then
-                    dialNaca = True
+                    keyMismatch = True
                 End If
 
             Case 1
                 '設定済みの場合は、設定値と完全に一致する場合に成功
                 If dialDirection(0) <> keyRL(0) Then
-                    dialNaca = True
+                    keyMismatch = True
                 End If
                 If dialDirection(1) <> keyRL(1) Then
-                    dialNaca = True
+                    keyMismatch = True
                 End If
                 If dialDirection(2) <> keyRL(2) Then
-                    dialNaca = True
+                    keyMismatch = True
                 End If
                 If dialValue(0) <> keyValue(0) Then
-                    dialNaca = True
+                    keyMismatch = True
                 End If
                 If dialValue(1) <> keyValue(1) Then
-                    dialNaca = True
+                    keyMismatch = True
                 End If
                 If dialValue(2) <> keyValue(2) Then
-                    dialNaca = True
+                    keyMismatch = True
                 End If
 
         End Select
 
-        If dialNaca Then
+        If keyMismatch Then
             MsgBox("開錠キーが正しくありません", MsgBoxStyle.MsgBoxSetForeground + MsgBoxStyle.Information, My.Application.Info.ProductName)
             dialResetSub()
             Exit Sub

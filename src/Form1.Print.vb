@@ -86,10 +86,10 @@ Partial Public Class Form1
         printString = printString & "－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－" & vbCrLf
         ' The ? placeholder is positional in OleDb, so the parameter name is ignored. A Nothing
         ' category is sent as "". Rows with an empty 名称 are left out.
-        Dim cmd As New OleDb.OleDbDataAdapter("SELECT * FROM IDPasswordtbl WHERE 分類=? AND 名称<>'' ORDER BY 名称 ASC", oleCn)
-        cmd.SelectCommand.Parameters.AddWithValue("@Bunrui", If(BunruiSave, ""))
+        Dim adp As New OleDb.OleDbDataAdapter("SELECT * FROM IDPasswordtbl WHERE 分類=? AND 名称<>'' ORDER BY 名称 ASC", oleCn)
+        adp.SelectCommand.Parameters.AddWithValue("@Bunrui", If(BunruiSave, ""))
         Dim dts As New DataSet("dataset")
-        cmd.Fill(dts, "dtSetTable")
+        adp.Fill(dts, "dtSetTable")
         Dim tbl1 As DataTable = dts.Tables("dtSetTable")
         For i = 0 To tbl1.Rows.Count - 1
             Dim dr1 As DataRow = tbl1.Rows(i)
@@ -121,12 +121,11 @@ Partial Public Class Form1
             End If
             printString = printString & "－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－－" & vbCrLf
         Next
-        cmd.Dispose()
+        adp.Dispose()
         dts.Dispose()
     End Sub
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
-        ' Despite the name, lineNumber is a vertical offset in page units, not a line count.
-        Dim lineNumber As Integer = 0 '現在印刷しているページの行数
+        Dim lineOffset As Integer = 0 '現在印刷しているページの縦位置
         Dim lineString As String '印刷されるひとつながりの文字列
         Dim leftPosition As Integer = e.MarginBounds.Left '印刷開始位置（横）
         Dim topPosition As Integer = e.MarginBounds.Top '印刷開始位置（縦）
@@ -140,7 +139,7 @@ Partial Public Class Form1
 
         ' This test uses printFont.Height, while the step below uses GetHeight plus 5. A line is
         ' placed only while one font height still fits in the margin bounds.
-        While lineNumber + printFont.Height <= e.MarginBounds.Height AndAlso printPosition < printString.Length
+        While lineOffset + printFont.Height <= e.MarginBounds.Height AndAlso printPosition < printString.Length
             lineString = "" '一行の文字列を初期化する
             'e.MarginBounds.Widthを超える長さを探す
             While (printPosition < printString.Length)
@@ -154,11 +153,11 @@ Partial Public Class Form1
                 lineString += printString(printPosition)
                 printPosition += 1
             End While
-            e.Graphics.DrawString(lineString, printFont, Brushes.Black, leftPosition, topPosition + lineNumber)
+            e.Graphics.DrawString(lineString, printFont, Brushes.Black, leftPosition, topPosition + lineOffset)
             inHeight = printFont.GetHeight(e.Graphics)
             ' The step is the line height plus a 5-unit gap, rounded. With a height of 15.6, an
             ' offset of 0 becomes 21.
-            lineNumber = CInt(lineNumber + inHeight + 5.0F)
+            lineOffset = CInt(lineOffset + inHeight + 5.0F)
 
         End While
         'まだ印刷する文字列が残っているか調べる

@@ -161,7 +161,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub csTbAdd_Click(sender As Object, e As EventArgs) Handles csTbAdd.Click
-        Dim w1 As String = SheetNameCreateFunction(TreeView1.Nodes(0))
+        Dim w1 As String = BunruiNameCreateFunction(TreeView1.Nodes(0))
         Dim tn As TreeNode
 
         BunruiSave = w1
@@ -247,8 +247,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub csTbDelete_Click(sender As Object, e As EventArgs) Handles csTbDelete.Click
-        Dim dbCmd As String = "「" & TreeView1.SelectedNode.Text & "」とその内容を削除してもいいですか？"
-        If MsgBox(dbCmd, MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or
+        Dim msg As String = "「" & TreeView1.SelectedNode.Text & "」とその内容を削除してもいいですか？"
+        If MsgBox(msg, MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or
                   MsgBoxStyle.MsgBoxSetForeground, My.Application.Info.ProductName) = MsgBoxResult.Yes Then
             Try
                 oleCn.Open()  '接続開始
@@ -266,8 +266,8 @@ Partial Public Class Form1
                 TreeView1.SelectedNode = TreeView1.Nodes(0) '一番上の見出し語へ
             Catch ex As Exception
                 oleCn.Close()
-                dbCmd = "分類を削除中に異常が発生しました" & vbCrLf & vbCrLf & ex.ToString
-                MsgBox(dbCmd, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly Or
+                msg = "分類を削除中に異常が発生しました" & vbCrLf & vbCrLf & ex.ToString
+                MsgBox(msg, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly Or
                        MsgBoxStyle.MsgBoxSetForeground, My.Application.Info.ProductName)
             End Try
         End If
@@ -294,8 +294,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub csIDDelete_Click(sender As Object, e As EventArgs) Handles csIDDelete.Click
-        Dim dbCmd As String = "「" & TreeView1.SelectedNode.Text & "」を削除してもいいですか？"
-        If MsgBox(dbCmd, MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.MsgBoxSetForeground,
+        Dim msg As String = "「" & TreeView1.SelectedNode.Text & "」を削除してもいいですか？"
+        If MsgBox(msg, MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.MsgBoxSetForeground,
                     My.Application.Info.ProductName) = MsgBoxResult.Yes Then
             Try
                 oleCn.Open()  '接続開始
@@ -311,8 +311,8 @@ Partial Public Class Form1
                 TreeView1.SelectedNode = TreeView1.Nodes(0)
             Catch ex As Exception
                 oleCn.Close()
-                dbCmd = "ＩＤデータを削除中に異常が発生しました" & vbCrLf & vbCrLf & ex.ToString
-                MsgBox(dbCmd, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly Or MsgBoxStyle.MsgBoxSetForeground,
+                msg = "ＩＤデータを削除中に異常が発生しました" & vbCrLf & vbCrLf & ex.ToString
+                MsgBox(msg, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly Or MsgBoxStyle.MsgBoxSetForeground,
                    My.Application.Info.ProductName)
             End Try
         End If
@@ -322,14 +322,12 @@ Partial Public Class Form1
         TreeView1.ImageList = Me.ImageList1
         TreeView1.ShowPlusMinus = False
         TreeView1.Nodes.Clear()  '全ノードを削除
-        ' This local motoNode hides the field of the same name, so the drag source is not touched
-        ' here.
-        Dim motoNode As New TreeNode()
-        motoNode.ImageIndex = FolderIcon_Close
-        motoNode.SelectedImageIndex = FolderIcon_Close
-        motoNode.Text = "保管庫"
-        motoNode.Tag = "root"
-        TreeView1.Nodes.Add(motoNode)
+        Dim rootNode As New TreeNode()
+        rootNode.ImageIndex = FolderIcon_Close
+        rootNode.SelectedImageIndex = FolderIcon_Close
+        rootNode.Text = "保管庫"
+        rootNode.Tag = "root"
+        TreeView1.Nodes.Add(rootNode)
 
         oleCn.Open()  '接続開始
         ' GROUP BY returns at most one row, so root-level entries are added once even when ROOT
@@ -337,7 +335,7 @@ Partial Public Class Form1
         oleCmd = New OleDb.OleDbCommand("SELECT 分類 FROM IDPasswordtbl WHERE 分類='ROOT' GROUP BY 分類 ORDER BY 分類 ASC", oleCn)
         oleReader = oleCmd.ExecuteReader()
         Do While (oleReader.Read())
-            dataDisplaySub2(motoNode)
+            dataDisplaySub2(rootNode)
         Loop
         oleReader.Close()
         oleCmd.Dispose()
@@ -352,7 +350,7 @@ Partial Public Class Form1
                 .SelectedImageIndex = FolderIcon_Close
                 .Text = oleReader.GetString(0)
                 .Tag = "folder"
-                motoNode.Nodes.Add(w1)
+                rootNode.Nodes.Add(w1)
 
                 dataDisplaySub2(w1)
             End With
@@ -401,7 +399,7 @@ Partial Public Class Form1
     ''' "新しい分類_1" and "新しい分類_3" it returns "新しい分類_2". The prefix is six characters long, hence
     ''' Length &gt; 6 and Substring(6).
     ''' </summary>
-    Private Function SheetNameCreateFunction(ByVal sn As TreeNode) As String
+    Private Function BunruiNameCreateFunction(ByVal sn As TreeNode) As String
         '新しい分類名をハンドリング
         '同一の分類名が存在する時は「新しい分類_」に数字１から順次、追加する
         Dim w1 As String

@@ -25,10 +25,10 @@ Module MdRootPathChange
         End If
 
         Dim DestDrv As New DriveInfo(destFolder)    '参照先のドライブ
-        Dim SorcInfo As New DirectoryInfo(sourceFolder)  'コピー元のディレクトリオブジェクト生成
+        Dim SourceInfo As New DirectoryInfo(sourceFolder)  'コピー元のディレクトリオブジェクト生成
 
         '新しいルートと現在のドライブ割当状況を確認
-        If Int(DestDrv.AvailableFreeSpace / 1024) < Int(GetDirectorySize(SorcInfo) / 1024) Then
+        If Int(DestDrv.AvailableFreeSpace / 1024) < Int(GetDirectorySize(SourceInfo) / 1024) Then
             MsgBox("新しいルートフォルダを作成するための十分な空き容量がありません。処理を中断します", _
                    MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, _
                    My.Application.Info.ProductName)

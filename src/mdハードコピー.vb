@@ -22,17 +22,16 @@ Module mdハードコピー
         Dim bmpg As System.Drawing.Graphics = _
             System.Drawing.Graphics.FromImage(HardCopyImage)
         'GraphicsのHDCを取得
-        Dim dcDest As IntPtr = g.GetHdc()
-        ' dcSrc is the bitmap and receives the pixels, while dcDest is the form. &HCC0020 is
-        ' SRCCOPY.
-        Dim dcSrc As IntPtr = bmpg.GetHdc()
+        Dim dcSrc As IntPtr = g.GetHdc()
+        ' &HCC0020 is SRCCOPY.
+        Dim dcDest As IntPtr = bmpg.GetHdc()
         '画面イメージをBitmapに描画する
-        BitBlt(dcSrc, 0, 0, frm.ClientRectangle.Width, _
-            frm.ClientRectangle.Height, dcDest, 0, 0, &HCC0020)
+        BitBlt(dcDest, 0, 0, frm.ClientRectangle.Width, _
+            frm.ClientRectangle.Height, dcSrc, 0, 0, &HCC0020)
         'HDCを解放する
-        g.ReleaseHdc(dcDest)
+        g.ReleaseHdc(dcSrc)
         ' Both HDCs must be released before either Graphics object is used again.
-        bmpg.ReleaseHdc(dcSrc)
+        bmpg.ReleaseHdc(dcDest)
         bmpg.Dispose()
         g.Dispose()
 
