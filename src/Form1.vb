@@ -41,21 +41,12 @@ Partial Public Class Form1
     '  3:XML入力後
     '  4:Website実行,D&D処理後
     Private SyoriSw As Integer
-    ''' <summary>
-    ''' Starts as Nothing until a node is assigned, so code that reads it must allow for Nothing.
-    ''' </summary>
     Private CurNode As TreeNode  '選択中の末端や枝のノード
     Private KeySave As String  ' メニュー、ボタンがクリックした時のキーを保存
-    ''' <summary>
-    ''' Starts True, while UpdateFlag, AddHenkoSw and loadSw start False.
-    ''' </summary>
     Private EventOkFlag As Boolean = True
     Private UpdateFlag As Boolean      '更新したかのフラグ
     Private AddHenkoSw As Boolean
     Private SelNode As TreeNode 'foldercut用
-    ''' <summary>
-    ''' Upper bound 2 gives three elements in each array, indices 0 to 2.
-    ''' </summary>
     Private dialDirection(2) As String
     Private dialValue(2) As Integer
     Private colWidthData() As String
@@ -63,9 +54,6 @@ Partial Public Class Form1
 
     'セルの選択位置用
     Private csRowIdx As Int32
-    ''' <summary>
-    ''' Int32 is the same type as Integer.
-    ''' </summary>
     Private csColIdx As Int32
 
     'ノードの移動用
@@ -76,10 +64,6 @@ Partial Public Class Form1
     Private printFont As Font
     Private printPosition As Integer
 
-    ''' <summary>
-    ''' Dim at class level declares Private fields, with the same access as the Private members
-    ''' above.
-    ''' </summary>
     Dim marginTop As Integer
     Dim marginBottom As Integer
     Dim marginLeft As Integer
@@ -91,17 +75,9 @@ Partial Public Class Form1
     Dim MemoIcon_Normal As Integer = 2
     Dim MemoIcon_Open As Integer = 3
 
-    ''' <summary>
-    ''' Declared with upper bound 2, so each array has three elements, index 0 to 2. That is the
-    ''' same count as the LinkLabel3_0 to LinkLabel3_2 and linkBtn3_0 to linkBtn3_2 controls.
-    ''' </summary>
     Dim LinkLabel3(2) As LinkLabel 'LinkLabel3用配列'
     Dim linkBtn3(2) As Button     'linkBtn3用配列'
 
-    ''' <summary>
-    ''' Control fields are Nothing until InitializeComponent assigns them, so code that touches a
-    ''' control must come after this call.
-    ''' </summary>
     Public Sub New()
         InitializeComponent()
     End Sub
@@ -109,12 +85,7 @@ Partial Public Class Form1
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        ' The Finally block makes the base Form teardown run even if disposing the component
-        ' container throws, so the window handle and child controls are still released.
         Try
-            ' When disposing is False the call comes from the finalizer, where other managed
-            ' objects may already have been finalized, so the container is touched only on an
-            ' explicit Dispose. It is Nothing when no component was registered in it.
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If

@@ -48,7 +48,6 @@ Module MdRootPathChange
             ' Files copied before the failure remain in destFolder.
             Cursor.Current = Cursors.Default
             lbl.Text = ""
-            ' Inside a VB Catch block, Err.Number is set from the caught exception.
             MsgBox("新ルートフォルダへのコピー中に異常が発生しました（" & Err.Number & "）。処理を中断します｡", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, My.Application.Info.ProductName)    'ユーザーへ通知
             Return False
         End Try
