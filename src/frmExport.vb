@@ -111,9 +111,7 @@ Public Class frmExport
         ' partial file.
         tsEditor.Enabled = False
 
-        Dim result = doDownload()
-
-        If result Then
+        If doDownload() Then
             tsEditor.Enabled = True
         End If
         'タブ区切りのテキストファイルとしてエクスポートする
@@ -181,12 +179,9 @@ Public Class frmExport
             Exit Sub
         End If
 
-        Dim mFile As String
-        mFile = fileName
-
         Try
             ' Opens the file with the program associated with its extension.
-            System.Diagnostics.Process.Start(mFile)
+            System.Diagnostics.Process.Start(fileName)
         Catch ex As Exception
             MsgBox("何らかの理由によりエディタを起動することができません" & vbCrLf & vbCrLf & TextBox1.Text & vbCrLf & vbCrLf & ex.ToString(), MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground, My.Application.Info.ProductName)
         End Try
